@@ -318,9 +318,9 @@ Public Class Funktionen
         ' The segment after the S value must start with "G4P". With the default macro, "G4P0.600"
         ' yields "0.600".
         Dim macsubstring2() As String = Split(macsubstring(1), "G4P")
-        ' CDbl parses with the current culture, while Val always reads "." as the decimal point.
-        ' How "0.600" is read therefore depends on the system's number format.
-        Form1.NumericUpDown43.Value = CDbl(macsubstring2(1))
+        ' Val always reads "." as the decimal point, so "0.600" is 0.6 seconds in any culture:
+        ' the 600 ms that save_yaml writes after "G4P0.".
+        Form1.NumericUpDown43.Value = CInt(Val(macsubstring2(1)) * 1000)
     End Function
     ''' <summary>
     ''' The coolant block runs from its header to the line before the first empty line. It must
