@@ -12,7 +12,7 @@ Public Class Fluidcom
     ''' The port name is read from Global_Var.serportname once, when the instance is created. A
     ''' later change to that value does not reach this port.
     ''' </summary>
-    Public mySerialPort As New IO.Ports.SerialPort(Global_Var.serportname)
+    Public mySerialPort As New MonoSerialPort(Global_Var.serportname)
     Private WithEvents watchdog As New Timer
     Private cancel As Boolean = False
     Private status As String

@@ -5,7 +5,7 @@ Imports System.IO.Ports
 ''' DataReceived handler is attached at a time, either the console echo or the command reply check.
 ''' </summary>
 Public Class Testkonsole
-    Dim mySerialPort As New SerialPort(serportname)
+    Dim mySerialPort As New MonoSerialPort(serportname)
     Dim input As String
     Dim paketbuffer(1028) As Byte
     Dim alldata As New List(Of Byte())

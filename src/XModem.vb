@@ -3,7 +3,7 @@ Imports System.Threading
 Imports System.ComponentModel
 
 Public Class XModem
-    Public mySerialPort As New SerialPort(serportname)
+    Public mySerialPort As New MonoSerialPort(serportname)
     Private WithEvents bgw As New BackgroundWorker
     Private WithEvents bgw2 As New BackgroundWorker
 
