@@ -289,7 +289,8 @@ Public Class Funktionen
             Dim substring() As String = Split(item, "=")
             s_m.Rows.Add(New String() {Val(substring(0)), Val(Replace(substring(1), "%", ""))})
         Next
-        Form1.DataGridView1.DataSource = s_m
+        ' A copy each time: Mono's grid does not follow the rebuilt columns of a table it is bound to.
+        Form1.DataGridView1.DataSource = s_m.Copy()
         ' ComboBox18 is set to 0 for a reset pin on gpio.25 and to 1 for a fire button on gpio.25.
         ' The check below runs afterwards, so when both pins contain gpio.25 the fire button wins
         ' with index 1.
@@ -756,7 +757,7 @@ Public Class Funktionen
         Next
         If readcnt = 17 Then
             If Read_config_lines(ende + 1).Contains("x:") Then
-                read_y_achse(ende + 1)
+                read_x_achse(ende + 1)
             ElseIf Read_config_lines(ende + 1).Contains("z:") Then
                 read_z_achse(ende + 1)
             End If
@@ -870,7 +871,7 @@ Public Class Funktionen
             If Read_config_lines(ende + 1).Contains("z:") Then
                 read_z_achse(ende + 1)
             ElseIf Read_config_lines(ende + 1).Contains("y:") Then
-                read_z_achse(ende + 1)
+                read_y_achse(ende + 1)
             End If
             Return True
         Else
