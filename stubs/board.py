@@ -115,6 +115,7 @@ class Board:
                 self.send(bytes([ACK]))
                 with open(self.path(name), 'wb') as f:
                     f.write(bytes(data).rstrip(b'\x1a'))
+                time.sleep(0.5)  # writing the flash takes a while
                 self.log('  received %s, %d bytes' % (name, len(data.rstrip(b'\x1a'))))
                 return '[MSG:INFO: Received %s]\r\n' % name
             block = first + self.read(1028, 2)

@@ -45,6 +45,8 @@ Public Class Board
     Public Sub Dispose() Implements IDisposable.Dispose
         stub.Kill()
         stub.WaitForExit()
+        ' Runs what the program's workers posted back to this thread when they completed.
+        Application.DoEvents()
         If File.Exists(Link) Then File.Delete(Link)
         Directory.Delete(Folder, True)
     End Sub

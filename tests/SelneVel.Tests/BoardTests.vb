@@ -1,0 +1,127 @@
+''' <summary>
+''' The jobs that talk to the board, through Fluidcom, XModem, Direkt_Upload, Testkonsole and
+''' Form1 as the program joins them, against the board stand-in.
+''' </summary>
+Public Class BoardTests
+    ReadOnly f As Form1 = SelneVel.My.MyProject.Forms.Form1
+
+    Private Shared Function Listed(fkl As Fluidcom, name As String) As Integer
+        Dim liste As New List(Of String)
+        Assert.True(fkl.get_file_list(liste))
+        For Each line In liste
+            Dim teile = Split(line, "           ")
+            If Replace(teile(0), vbLf, "") = name Then Return CInt(Replace(teile(1), "SIZE:", ""))
+        Next
+        Return -1
+    End Function
+
+    <Fact>
+    Public Sub Konfiguration_vom_Board_laden_fills_the_tabs_with_the_active_configuration()
+        Using board As New Board
+            Dim conf = Path.Combine(board.Folder, "config.yaml")
+            File.WriteAllText(conf, File.ReadAllText(conf).Replace("steps_per_mm: 400.000", "steps_per_mm: 123.456"))
+            Dim fkl As New Fluidcom, name As String = Nothing, text As String = Nothing
+            Assert.True(fkl.get_aktiv_konf_name(name))
+            Assert.Equal("config.yaml", name)
+            Assert.True(fkl.download_to_ram(name, Listed(fkl, name), text))
+            Assert.True(Funktionen.read_linearray(Split(text, vbLf)))
+            Assert.Equal(123.456D, f.NumericUpDown37.Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_download_whose_size_differs_from_the_listed_one_is_refused()
+        Using board As New Board
+            Dim fkl As New Fluidcom, text As String = Nothing
+            Assert.False(fkl.download_to_ram("config.yaml", Listed(fkl, "config.yaml") + 1, text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Konfiguration_zum_Board_senden_uploads_sets_active_and_restarts()
+        Using board As New Board
+            Funktionen.read_file(Board.DefaultConfig)
+            f.NumericUpDown8.Value = 81.633D
+            Dim text As String = Nothing, sent As String = Nothing
+            speichern.save_yaml_string(text)
+            Dim dialog As New Direkt_Upload
+            Dim args As Object() = {System.Text.Encoding.UTF8.GetBytes(text), "neu.yaml", sent}
+            Assert.True(CBool(GetType(Direkt_Upload).GetMethod("sende_daten_erstellen", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dialog, args)))
+            Assert.Equal(text, File.ReadAllText(Path.Combine(board.Folder, "neu.yaml")))
+            Dim fkl As New Fluidcom, name As String = Nothing
+            Assert.True(fkl.set_aktiv_konf_name(CStr(args(2))))
+            Assert.True(fkl.get_aktiv_konf_name(name))
+            Assert.Equal("neu.yaml", name)
+            Assert.True(fkl.neustart())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Backup_saves_the_board_file_to_documents()
+        Using board As New Board
+            Dim fkl As New Fluidcom
+            Dim ordner = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Garsatra")
+            Dim vorher = If(Directory.Exists(ordner), Directory.GetFiles(ordner), {})
+            Assert.True(fkl.makebck("config.yaml", Listed(fkl, "config.yaml")))
+            Dim neu = Directory.GetFiles(ordner).Except(vorher).Single()
+            Assert.Equal(File.ReadAllBytes(Path.Combine(board.Folder, "config.yaml")), File.ReadAllBytes(neu))
+            File.Delete(neu)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Active_configuration_is_read_and_a_file_deleted()
+        Using board As New Board
+            File.WriteAllText(Path.Combine(board.Folder, "alt.yaml"), "x")
+            Dim fkl As New Fluidcom, data As String() = Nothing, name As String = Nothing
+            Assert.True(fkl.get_aktiv_konfig(data, name))
+            Assert.Equal("config.yaml", name)
+            Assert.Contains("  idle_ms: 255", data)
+            Assert.True(fkl.delete_file("alt.yaml"))
+            Assert.False(File.Exists(Path.Combine(board.Folder, "alt.yaml")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Port_choice_lists_the_board_and_stores_the_chosen_port()
+        Using board As New Board("/dev/ttyUSB8")
+            Dim form As New Form1
+            GetType(Form1).GetMethod("refresh_ports", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, Nothing)
+            GetType(Form1).GetField("blocken", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, False)
+            Dim items = form.ToolStripComboBox1.Items
+            Assert.Equal("...Liste aktualisieren", items(items.Count - 1))
+            serportname = ""
+            form.ToolStripComboBox1.SelectedIndex = items.IndexOf(board.Link)
+            Assert.Equal(board.Link, SelneVel.My.MySettings.Default.meinport)
+            Assert.Equal(board.Link, serportname)
+            form.ToolStripComboBox1.SelectedIndex = items.Count - 1
+            Assert.Equal(board.Link, form.ToolStripComboBox1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Konsole_lists_files_runs_commands_and_frees_the_port_on_closing()
+        Using board As New Board
+            Dim konsole As New Testkonsole
+            konsole.Show()
+            board.WaitFor(Function() konsole.ListBox1.Items.Count > 0)
+            Assert.StartsWith("config.yaml           SIZE:", konsole.ListBox1.Items(0).ToString)
+            konsole.TabControl1.SelectedTab = konsole.TabPage1
+            konsole.TextBox2.Text = "$T"
+            konsole.Button1.PerformClick()
+            board.WaitFor(Function() konsole.TextBox1.Text.Contains("State 0"))
+            Assert.Contains("State 0", konsole.TextBox1.Text)
+            konsole.Close()
+            Dim port As New MonoSerialPort(board.Link)
+            port.Open()
+            port.Write("$T" & vbCr)
+            Dim antwort = ""
+            board.WaitFor(Function()
+                              antwort &= port.ReadExisting()
+                              Return antwort.EndsWith("ok" & vbCrLf)
+                          End Function)
+            port.Close()
+            Assert.Equal("State 0 (Idle)" & vbCrLf & "ok" & vbCrLf, antwort)
+        End Using
+    End Sub
+End Class
