@@ -417,8 +417,8 @@ Public Class Testkonsole
     ''' spaces, so both places must stay in step.
     ''' </summary>
     Private Sub fill_file_list()
-        ' Splitting on CR leaves the LF of each CRLF at the start of the next line. That is why
-        ' the buttons strip vbLf from the name.
+        ' Splitting on CR leaves the LF of each CRLF at the start of the next line. It is removed
+        ' below, after the echoed command, as Mono's list box shows it as a line break.
         Dim Befehle() As String = Split(File_list_controller(0), vbCr, , CompareMethod.Binary)
         setlbxclear("kill", ListBox1)
         For Each zeile As String In Befehle
@@ -429,6 +429,7 @@ Public Class Testkonsole
                 dateiname = Replace(dateiname, vbCr, "", 1, , CompareMethod.Binary)
                 ' The first line also carries the echoed command before the first entry.
                 dateiname = Replace(dateiname, "$LocalFS/List" & vbLf, "", 1, , CompareMethod.Binary)
+                dateiname = Replace(dateiname, vbLf, "", 1, , CompareMethod.Binary)
                 dateiname = Replace(dateiname, "|", "           ", 1, , CompareMethod.Binary)
                 setlbx(dateiname, ListBox1)
             End If

@@ -102,10 +102,11 @@ Public Class BoardTests
     <Fact>
     Public Sub Konsole_lists_files_runs_commands_and_frees_the_port_on_closing()
         Using board As New Board
+            File.WriteAllText(Path.Combine(board.Folder, "neu.yaml"), "x")
             Dim konsole As New Testkonsole
             konsole.Show()
-            board.WaitFor(Function() konsole.ListBox1.Items.Count > 0)
-            Assert.StartsWith("config.yaml           SIZE:", konsole.ListBox1.Items(0).ToString)
+            board.WaitFor(Function() konsole.ListBox1.Items.Count = 2)
+            Assert.Equal({"config.yaml           SIZE:3343", "neu.yaml           SIZE:1"}, konsole.ListBox1.Items.Cast(Of String)())
             konsole.TabControl1.SelectedTab = konsole.TabPage1
             konsole.TextBox2.Text = "$T"
             konsole.Button1.PerformClick()
