@@ -101,6 +101,10 @@ Public Class Direkt_Upload
                         Return
                     End If
                 End If
+            Else
+                MsgBox("Fehler beim abruf")
+                ref("Fehler", 0)
+                Return
             End If
         End If
         ref("Neue Konfiguration zusammenstellen", 5)

@@ -38,6 +38,7 @@ Public Class Fluidcom
     ''' </summary>
     Private Sub Watchdog_ena(start As Boolean, Optional time_ As Integer = 2000)
         If start = True Then
+            cancel = False
             watchdog.Interval = time_
             watchdog.Enabled = True
             watchdog.Start()
@@ -90,6 +91,7 @@ Public Class Fluidcom
             ' Board in Statusrückmeldung versetzen
             mySerialPort.Write(Chr(12))
             sclose()
+            Return True
         End If
 
 
@@ -110,6 +112,7 @@ Public Class Fluidcom
             mySerialPort.Write("$config/filename" + Chr(13))
             Threading.Thread.Sleep(100)
             Do
+                Application.DoEvents()
                 If cancel = True Then Return False
                 Empfangspuffer += mySerialPort.ReadExisting
             Loop Until Empfangspuffer.Contains("$config/filename") And Empfangspuffer.Contains("ok") And Empfangspuffer.ToLower.Contains("yaml")
@@ -125,6 +128,7 @@ Public Class Fluidcom
             mySerialPort.Write("$cd" + Chr(13))
             Threading.Thread.Sleep(100)
             Do
+                Application.DoEvents()
                 If cancel = True Then Return False
                 Empfangspuffer += mySerialPort.ReadExisting
             Loop Until (Empfangspuffer.StartsWith("$cd") And Empfangspuffer.EndsWith("ok" + Chr(13) + Chr(10)))
@@ -155,6 +159,7 @@ Public Class Fluidcom
             mySerialPort.Write("$Localfs/Delete=" + name + Chr(13))
             Threading.Thread.Sleep(100)
             Do
+                Application.DoEvents()
                 If cancel = True Then Return False
                 Empfangspuffer += mySerialPort.ReadExisting
             Loop Until Empfangspuffer.Contains("$Localfs/Delete=" + name) And Empfangspuffer.Contains("ok")
@@ -233,6 +238,7 @@ Public Class Fluidcom
             mySerialPort.Write("$config/filename=" + name + Chr(13))
             Threading.Thread.Sleep(100)
             Do
+                Application.DoEvents()
                 If cancel = True Then Return False
                 Empfangspuffer += mySerialPort.ReadExisting
             Loop Until Empfangspuffer.Contains("$config/filename=" + name) And Empfangspuffer.Contains("ok") And Empfangspuffer.ToLower.Contains("yaml")
@@ -259,6 +265,7 @@ Public Class Fluidcom
             mySerialPort.Write("$bye" + Chr(13))
             Threading.Thread.Sleep(100)
             Do
+                Application.DoEvents()
                 If cancel = True Then Return False
                 Empfangspuffer += mySerialPort.ReadExisting
             Loop Until Empfangspuffer.Contains("$bye") And Empfangspuffer.Contains("ok")
@@ -286,6 +293,7 @@ Public Class Fluidcom
             mySerialPort.Write("$LocalFS/List" + Chr(13))
             Threading.Thread.Sleep(100)
             Do
+                Application.DoEvents()
                 If cancel = True Then Return False
                 Empfangspuffer += mySerialPort.ReadExisting
             Loop Until Empfangspuffer.Contains("$LocalFS/List") And Empfangspuffer.EndsWith("ok" + Chr(13) + Chr(10))
@@ -381,8 +389,8 @@ Public Class Fluidcom
 
     ''' <summary>
     ''' This joins the raw stream and walks the 1K blocks in sequence order, checking the CRC of
-    ''' each. It joins the payloads, removes every byte of value 26, and requires exactly bytecnt
-    ''' bytes. Then it writes filenamesv and checks the written length.
+    ''' each. It joins the payloads, removes the bytes of value 26 at the end, and requires
+    ''' exactly bytecnt bytes. Then it writes filenamesv and checks the written length.
     ''' </summary>
     Private Function check_received_data2(filenamesv As String, bytecnt As Integer) As Boolean
         checked_and_union_data.Clear()
@@ -399,7 +407,7 @@ Public Class Fluidcom
         Dim cntnext As Integer = 1
         For i As Integer = 3 To combined_data.Count - 1
             ' A block header is STX (2), the expected block number, and 255 minus that number.
-            If combined_data(i - 3) = 2 And combined_data(i - 2) = cntnext And combined_data(i - 1) = 255 - cntnext Then
+            If combined_data(i - 3) = 2 And combined_data(i - 2) = cntnext Mod 256 And combined_data(i - 1) = 255 - cntnext Mod 256 Then
                 If i >= 3 Then
 
                     ' The 1024 payload bytes start at i. A stream that ends early makes the
@@ -429,7 +437,7 @@ Public Class Fluidcom
                         ' the next header at 1029. The scan resumes at i = 1004 and matches at i =
                         ' 1032.
                         i = i + 1000
-                        If combined_data(i + 1023) = 26 Then
+                        If dummy(1023) = 26 Then
                             ready = True
                             Exit For
                         End If
@@ -450,6 +458,8 @@ Public Class Fluidcom
             For i As Integer = fulsizedata.Count - 1 To 0 Step -1
                 If fulsizedata(i) = 26 Then
                     fulsizedata.RemoveAt(i)
+                Else
+                    Exit For
                 End If
             Next
             Dim nocrc_zeitz As Byte() = fulsizedata.ToArray
@@ -477,6 +487,8 @@ Public Class Fluidcom
                 Return False
             End If
 
+        Else
+            Return False
         End If
         Return True
     End Function
@@ -499,7 +511,7 @@ Public Class Fluidcom
         Next
         Dim cntnext As Integer = 1
         For i As Integer = 3 To combined_data.Count - 1
-            If combined_data(i - 3) = 2 And combined_data(i - 2) = cntnext And combined_data(i - 1) = 255 - cntnext Then
+            If combined_data(i - 3) = 2 And combined_data(i - 2) = cntnext Mod 256 And combined_data(i - 1) = 255 - cntnext Mod 256 Then
                 If i >= 3 Then
 
                     Dim dummy(1023) As Byte
@@ -519,7 +531,7 @@ Public Class Fluidcom
                         checked_and_union_data.Add(dummy)
                         cntnext = cntnext + 1
                         i = i + 1000
-                        If combined_data(i + 1023) = 26 Then
+                        If dummy(1023) = 26 Then
                             ready = True
                             Exit For
                         End If
@@ -540,6 +552,8 @@ Public Class Fluidcom
             For i As Integer = fulsizedata.Count - 1 To 0 Step -1
                 If fulsizedata(i) = 26 Then
                     fulsizedata.RemoveAt(i)
+                Else
+                    Exit For
                 End If
             Next
             Dim nocrc_zeitz As Byte() = fulsizedata.ToArray
@@ -555,7 +569,7 @@ Public Class Fluidcom
 
 
         Else
-            Return True
+            Return False
         End If
     End Function
 

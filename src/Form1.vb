@@ -229,7 +229,7 @@ Partial Public Class Form1
                 ' again on that.
                 file = Split(file200, vbCrLf)
                 If file.Length <= 5 Then file = Split(file200, vbLf)
-                If file.Length <= 5 Then MsgBox("Fehler beim Abruf, Daten inkompatibel")
+                If file.Length <= 5 Then MsgBox("Fehler beim Abruf, Daten inkompatibel") : Exit Sub
 
                 If read_linearray(file) Then
                     Me.Text = merge_title & "    " & aktiv_konf

@@ -57,11 +57,13 @@ Public Class Funktionen
             If titel.StartsWith("control:") Then
                 If read_control(cnt) = False Then
                     MsgBox("Datensätze Region control unplausiebel")
+                    Return False
                 End If
             End If
             If titel.StartsWith("macros:") Then
                 If read_macro(cnt) = False Then
                     MsgBox("Datensätze Region macros unplausiebel")
+                    Return False
                 End If
             End If
             cnt = cnt + 1
@@ -320,7 +322,7 @@ Public Class Funktionen
         ' yields "0.600".
         Dim macsubstring2() As String = Split(macsubstring(1), "G4P")
         ' Val always reads "." as the decimal point, so "0.600" is 0.6 seconds in any culture:
-        ' the 600 ms that save_yaml writes after "G4P0.".
+        ' 600 ms, which save_yaml writes back as seconds after "G4P".
         Form1.NumericUpDown43.Value = CInt(Val(macsubstring2(1)) * 1000)
     End Function
     ''' <summary>
@@ -329,7 +331,7 @@ Public Class Funktionen
     ''' </summary>
     Public Shared Function read_cooling(ByVal cnt As Integer) As Boolean
         Dim readcnt As Integer = 0
-        Dim ende As Integer
+        Dim ende As Integer = Read_config_lines.Count - 1
         For i = cnt To Read_config_lines.Count - 1
             If Read_config_lines(i).Length = 0 Then
                 ende = i - 1
@@ -360,7 +362,7 @@ Public Class Funktionen
     ''' </summary>
     Public Shared Function read_Laser(ByVal cnt As Integer) As Boolean
         Dim readcnt As Integer = 0
-        Dim ende As Integer
+        Dim ende As Integer = Read_config_lines.Count - 1
         For i = cnt To Read_config_lines.Count - 1
             If Read_config_lines(i).Length = 0 Then
                 ende = i - 1
@@ -399,7 +401,7 @@ Public Class Funktionen
     ''' </summary>
     Public Shared Function read_control(ByVal cnt As Integer) As Boolean
         Dim readcnt As Integer = 0
-        Dim ende As Integer
+        Dim ende As Integer = Read_config_lines.Count - 1
         For i = cnt To Read_config_lines.Count - 1
             If Read_config_lines(i).Length = 0 Then
                 ende = i - 1
@@ -434,7 +436,7 @@ Public Class Funktionen
     ''' </summary>
     Public Shared Function read_macro(ByVal cnt As Integer) As Boolean
         Dim readcnt As Integer = 0
-        Dim ende As Integer
+        Dim ende As Integer = Read_config_lines.Count - 1
         For i = cnt To Read_config_lines.Count - 1
             If Read_config_lines(i).Length = 0 Then
                 ende = i - 1
@@ -473,7 +475,7 @@ Public Class Funktionen
     ''' </summary>
     Public Shared Function read_start(ByVal cnt As Integer) As Boolean
         Dim readcnt As Integer = 0
-        Dim ende As Integer
+        Dim ende As Integer = Read_config_lines.Count - 1
         For i = cnt To Read_config_lines.Count - 1
             If Read_config_lines(i).Length = 0 Then
                 ende = i - 1
@@ -645,9 +647,9 @@ Public Class Funktionen
         ' one.
         If readcnt = 17 Then
             If Read_config_lines(ende + 1).Contains("y:") Then
-                read_y_achse(ende + 1)
+                Return read_y_achse(ende + 1)
             ElseIf Read_config_lines(ende + 1).Contains("z:") Then
-                read_z_achse(ende + 1)
+                Return read_z_achse(ende + 1)
             End If
             Return True
         Else
@@ -757,9 +759,9 @@ Public Class Funktionen
         Next
         If readcnt = 17 Then
             If Read_config_lines(ende + 1).Contains("x:") Then
-                read_x_achse(ende + 1)
+                Return read_x_achse(ende + 1)
             ElseIf Read_config_lines(ende + 1).Contains("z:") Then
-                read_z_achse(ende + 1)
+                Return read_z_achse(ende + 1)
             End If
             Return True
         Else
@@ -868,10 +870,10 @@ Public Class Funktionen
             End If
         Next
         If readcnt = 17 Then
-            If Read_config_lines(ende + 1).Contains("z:") Then
-                read_z_achse(ende + 1)
+            If Read_config_lines(ende + 1).Contains("x:") Then
+                Return read_x_achse(ende + 1)
             ElseIf Read_config_lines(ende + 1).Contains("y:") Then
-                read_y_achse(ende + 1)
+                Return read_y_achse(ende + 1)
             End If
             Return True
         Else

@@ -900,7 +900,7 @@ abbruch:
         index = 1
 
         For i As Integer = 3 To zu_pruefende_daten.Count - 1
-            If (zu_pruefende_daten(i - 3) = 2) And (zu_pruefende_daten(i - 2) = (index)) And (zu_pruefende_daten(i - 1) = ((&HFF) - (index))) And (i >= 3) Then
+            If (zu_pruefende_daten(i - 3) = 2) And (zu_pruefende_daten(i - 2) = (index Mod 256)) And (zu_pruefende_daten(i - 1) = ((&HFF) - (index Mod 256))) And (i >= 3) Then
 
                 Dim daten_pruef_block(1023) As Byte
 
@@ -922,7 +922,7 @@ abbruch:
                     checked_and_union_data.Add(daten_pruef_block)
                     index = index + 1
                     i = i + 1000
-                    If zu_pruefende_daten(i + 1023) = &H1A Then
+                    If daten_pruef_block(1023) = &H1A Then
                         ready = True
                         Exit For
                     End If
@@ -951,14 +951,15 @@ abbruch:
 
                 If List_of_bytes(t) = &H1A Then
                     List_of_bytes.RemoveAt(t)
-
+                Else
+                    Exit For
                 End If
 
             Next
             Dim zusammengesetzte_daten() As Byte = List_of_bytes.ToArray
 
-            ' The listed size is the only end-to-end check. Removing a 0x1A that belonged to the
-            ' file makes the lengths differ, and nothing is written.
+            ' The listed size is the only end-to-end check. When the lengths differ, nothing is
+            ' written.
             If zusammengesetzte_daten.Count = bytecnt Then
                 setlblTxt2("Daten erfolgreich wurde geprüft", Label1)
 
@@ -1007,6 +1008,9 @@ abbruch:
 
             togglebuttons(True)
 
+        Else
+            setlblTxt2("Fehler bei der Datenprüfung, vorgang abgebrochen", Label1)
+            Return False
         End If
         Return True
 

@@ -193,8 +193,9 @@ Weiter3:
         watchdog.Enabled = True
         packetbloecke = send_data
 
-        ' The 20 seconds run from the start of the transfer and are not restarted by progress.
-        watchdog.Interval = 20000 ' 20 sekunden
+        ' The time runs from the start of the transfer: 20 seconds plus one second for each block,
+        ' enough for its five tries of 200 ms.
+        watchdog.Interval = 20000 + packetbloecke.Count * 1000 ' 20 sekunden + 1 je Block
         watchdog.Start()
 
         bgw.RunWorkerAsync()
@@ -275,7 +276,8 @@ Weiter3:
                 Dim result As DialogResult = MessageBox.Show("Die Maschine befindet sich im zustand ""Alarm"" , soll ein Unlock versucht werden?", "Falscher Maschinen Status", MessageBoxButtons.YesNo)
                 Select Case result
                     Case DialogResult.No
-                        ' Jumps straight to cleanup. done stays unchanged on this path.
+                        ' Jumps straight to cleanup; erg stays False.
+                        done = True
                         GoTo abbruch
                     Case DialogResult.Yes
                         Status = "Alarm Disable wird angefordert"
@@ -360,6 +362,8 @@ Weiter3:
                         Exit Do
                     End If
                 Next
+                ' Kept, as they can be the start of the next block.
+                empfangene_Daten.Add(empfang1)
             End If
 
             Thread.Sleep(50)

@@ -133,12 +133,12 @@ Public Class speichern
         Dim firemacro As String
         ' The macro is filled before it goes into the template, so $PWR$ and $MS$ are only looked
         ' for inside the macro and never in the template text.
-        firemacro = " M3&G1F100S$PWR$&G4P0.$MS$&S0&G0&M5"
+        firemacro = " M3&G1F100S$PWR$&G4P$MS$&S0&G0&M5"
         ' S is ten times the power field, rounded by Convert.ToInt32 to the nearest integer with
         ' ties going to the even one: 50 gives S500, 12.34 gives S123, 12.35 gives S124.
         firemacro = Replace(firemacro, "$PWR$", Replace(Convert.ToInt32(Form1.NumericUpDown44.Value * 10).ToString, ",", "."))
-        ' The value is appended after the "0." in the macro text, so 250 gives P0.250.
-        firemacro = Replace(firemacro, "$MS$", Replace(Form1.NumericUpDown43.Value.ToString, ",", "."))
+        ' The milliseconds are written as seconds, so 250 gives P0.25.
+        firemacro = Replace(firemacro, "$MS$", Replace((Form1.NumericUpDown43.Value / 1000).ToString, ",", "."))
 
         ' This placeholder is delimited by ampersands rather than dollar signs.
         filedata = Replace(filedata, "&firemacro&", firemacro)
@@ -265,9 +265,9 @@ Public Class speichern
         yamldata = Replace(yamldata, "$fire_pin$", Global_Var.No_pin)
 
         Dim firemacro As String
-        firemacro = " M3&G1F100S$PWR$&G4P0.$MS$&S0&G0&M5"
+        firemacro = " M3&G1F100S$PWR$&G4P$MS$&S0&G0&M5"
         firemacro = Replace(firemacro, "$PWR$", Replace(Convert.ToInt32(Form1.NumericUpDown44.Value * 10).ToString, ",", "."))
-        firemacro = Replace(firemacro, "$MS$", Replace(Form1.NumericUpDown43.Value.ToString, ",", "."))
+        firemacro = Replace(firemacro, "$MS$", Replace((Form1.NumericUpDown43.Value / 1000).ToString, ",", "."))
 
         yamldata = Replace(yamldata, "&firemacro&", firemacro)
 

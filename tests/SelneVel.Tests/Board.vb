@@ -10,7 +10,7 @@ Public Class Board
     Public ReadOnly Link As String
     Private ReadOnly stub As Process
 
-    Public Sub New(Optional link As String = Nothing)
+    Public Sub New(Optional link As String = Nothing, Optional alarm As Boolean = False)
         Me.Link = If(link, Folder & ".tty")
         Directory.CreateDirectory(Folder)
         File.Copy(DefaultConfig, Path.Combine(Folder, "config.yaml"))
@@ -18,7 +18,7 @@ Public Class Board
         Do Until File.Exists(Path.Combine(root, "stubs", "board.py"))
             root = Path.GetDirectoryName(root.TrimEnd("/"c))
         Loop
-        stub = Process.Start(New ProcessStartInfo("python3", String.Format("""{0}"" --dir ""{1}"" --link ""{2}""", Path.Combine(root, "stubs", "board.py"), Folder, Me.Link)) With {.UseShellExecute = False})
+        stub = Process.Start(New ProcessStartInfo("python3", String.Format("""{0}"" --dir ""{1}"" --link ""{2}""{3}", Path.Combine(root, "stubs", "board.py"), Folder, Me.Link, If(alarm, " --alarm", ""))) With {.UseShellExecute = False})
         Do Until File.Exists(Me.Link)
             Threading.Thread.Sleep(50)
         Loop
@@ -30,6 +30,38 @@ Public Class Board
             Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Garsatragr.yaml")
         End Get
     End Property
+
+    ''' <summary>
+    ''' The program's message boxes (Mono's MessageBoxForm), answered with Antwort by a thread of
+    ''' its own; Meldungen holds their texts.
+    ''' </summary>
+    Public Shared Antwort As DialogResult = DialogResult.OK
+    Public Shared ReadOnly Meldungen As New List(Of String)
+
+    Shared Sub New()
+        Dim t As New Thread(AddressOf Antworten) With {.IsBackground = True}
+        t.Start()
+    End Sub
+
+    Private Shared Sub Antworten()
+        Dim beantwortet As New HashSet(Of Form)
+        Do
+            Thread.Sleep(100)
+            Try
+                For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Visible).ToArray()
+                    If beantwortet.Add(box) Then box.BeginInvoke(New Action(Sub() Beantworten(box)))
+                Next
+            Catch ex As InvalidOperationException
+            End Try
+        Loop
+    End Sub
+
+    Private Shared Sub Beantworten(box As Form)
+        SyncLock Meldungen
+            Meldungen.Add(CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)))
+        End SyncLock
+        box.DialogResult = Antwort
+    End Sub
 
     ''' <summary>
     ''' Runs the window's messages until the condition holds, at most ten seconds.

@@ -26,14 +26,19 @@ Public Class BoardTests
             Assert.True(fkl.download_to_ram(name, Listed(fkl, name), text))
             Assert.True(Funktionen.read_linearray(Split(text, vbLf)))
             Assert.Equal(123.456D, f.NumericUpDown37.Value)
+            Assert.True(fkl.disable_echo())
         End Using
     End Sub
 
     <Fact>
-    Public Sub A_download_whose_size_differs_from_the_listed_one_is_refused()
+    Public Sub A_download_failing_its_checks_is_refused()
         Using board As New Board
             Dim fkl As New Fluidcom, text As String = Nothing
             Assert.False(fkl.download_to_ram("config.yaml", Listed(fkl, "config.yaml") + 1, text))
+            ' A full last block carries no end marker.
+            File.WriteAllText(Path.Combine(board.Folder, "voll.yaml"), New String("a"c, 1024))
+            Assert.False(fkl.download_to_ram("voll.yaml", 1024, text))
+            Assert.False(fkl.makebck("voll.yaml", 1024))
         End Using
     End Sub
 
@@ -57,14 +62,61 @@ Public Class BoardTests
     End Sub
 
     <Fact>
+    Public Sub A_file_filling_most_of_its_last_block_arrives_whole()
+        Using board As New Board
+            Dim inhalt = New String("a"c, 999) & vbLf
+            File.WriteAllText(Path.Combine(board.Folder, "klein.yaml"), inhalt)
+            Dim fkl As New Fluidcom, text As String = Nothing
+            Assert.True(fkl.download_to_ram("klein.yaml", 1000, text))
+            Assert.Equal(inhalt, text)
+            Dim xm As New XModem With {.Filename = "klein.yaml"}
+            xm.receive_file()
+            board.WaitFor(Function() xm.done)
+            Dim konsole As New Testkonsole, ziel = Path.GetTempFileName()
+            GetType(Testkonsole).GetField("alldata", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(konsole, xm.empfangene_Daten)
+            GetType(Testkonsole).GetMethod("check_received_data2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(konsole, {ziel, 1000})
+            Assert.Equal(inhalt, File.ReadAllText(ziel))
+            File.Delete(ziel)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_download_from_a_board_in_alarm_ends_when_the_unlock_is_declined()
+        Using board As New Board(alarm:=True)
+            Board.Antwort = DialogResult.No
+            Try
+                Dim xm As New XModem With {.Filename = "config.yaml"}
+                xm.receive_file()
+                board.WaitFor(Function() xm.done)
+                Assert.True(xm.done)
+                Assert.False(xm.erg)
+            Finally
+                Board.Antwort = DialogResult.OK
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Deleting_a_missing_file_times_out_and_the_next_command_runs()
+        Using board As New Board
+            Dim fkl As New Fluidcom
+            Assert.False(fkl.delete_file("fehlt.yaml"))
+            Assert.Contains("Zeitüberschreitung bei der Befehlsausführung", Board.Meldungen)
+            Assert.NotEqual(-1, Listed(fkl, "config.yaml"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Backup_saves_the_board_file_to_documents()
         Using board As New Board
+            ' 1000 bytes: the end of the file lies near the end of its only block.
+            File.WriteAllText(Path.Combine(board.Folder, "klein.yaml"), New String("a"c, 999) & vbLf)
             Dim fkl As New Fluidcom
             Dim ordner = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Garsatra")
             Dim vorher = If(Directory.Exists(ordner), Directory.GetFiles(ordner), {})
-            Assert.True(fkl.makebck("config.yaml", Listed(fkl, "config.yaml")))
+            Assert.True(fkl.makebck("klein.yaml", Listed(fkl, "klein.yaml")))
             Dim neu = Directory.GetFiles(ordner).Except(vorher).Single()
-            Assert.Equal(File.ReadAllBytes(Path.Combine(board.Folder, "config.yaml")), File.ReadAllBytes(neu))
+            Assert.Equal(File.ReadAllBytes(Path.Combine(board.Folder, "klein.yaml")), File.ReadAllBytes(neu))
             File.Delete(neu)
         End Using
     End Sub

@@ -45,6 +45,9 @@ Public Class ConfigTests
         Assert.Equal(250D, f.NumericUpDown43.Value)
         Assert.Equal(3, f.DataGridView1.RowCount)
         Assert.Contains("  speed_map: 0=0% 1000=100%" & vbLf, File.ReadAllText(name))
+        f.NumericUpDown43.Value = 250.5D
+        speichern.save_yaml(name)
+        Assert.Contains("&G4P0.2505&", File.ReadAllText(name))
         File.Delete(name)
     End Sub
 
@@ -106,23 +109,43 @@ Public Class ConfigTests
 
     <Fact>
     Public Sub A_file_missing_a_key_of_a_section_is_refused()
-        Dim name = WithLines(Function(t) t.Replace("  pulse_us: 2" & vbLf, ""))
-        Assert.False(Funktionen.read_file(name))
+        For Each name In {WithLines(Function(t) t.Replace("  pulse_us: 2" & vbLf, "")), WithLines(Function(t) t.Replace("    max_travel_mm: 300.000" & vbLf, ""))}
+            Assert.False(Funktionen.read_file(name))
+            File.Delete(name)
+        Next
+        Dim ohne = WithLines(Function(t) t.Replace("  reset_pin: gpio.25:low:pu" & vbLf, ""))
+        Assert.False(Funktionen.read_linearray(File.ReadAllLines(ohne)))
+        Assert.Contains("Datensätze Region control unplausiebel", Board.Meldungen)
+        File.Delete(ohne)
+    End Sub
+
+    <Fact>
+    Public Sub A_section_at_the_end_of_the_file_is_read()
+        Dim name = WithLines(Function(t)
+                                 Dim macros = t.Substring(t.IndexOf("macros:"), t.IndexOf("coolant:") - t.IndexOf("macros:"))
+                                 Return t.Replace(macros, "") & macros.Replace("0.600", "0.300").TrimEnd()
+                             End Function)
+        Assert.True(Funktionen.read_file(name))
+        Assert.Equal(300D, f.NumericUpDown43.Value)
         File.Delete(name)
     End Sub
 
     <Fact>
-    Public Sub Axes_in_the_order_y_x_z_land_in_their_own_axes()
-        Dim name = WithLines(Function(t)
-                                 Dim x = t.IndexOf("  x:"), y = t.IndexOf("  y:"), z = t.IndexOf("  z:")
-                                 Return t.Substring(0, x) & t.Substring(y, z - y).Replace("80.000", "70.000") & t.Substring(x, y - x).Replace("80.000", "90.000") & t.Substring(z)
-                             End Function)
-        Assert.True(Funktionen.read_file(name))
-        Assert.Equal(90D, f.NumericUpDown8.Value)
-        Assert.Equal(400D, f.NumericUpDown5.Value)
-        Assert.Equal(70D, f.NumericUpDown26.Value)
-        Assert.Equal(300D, f.NumericUpDown23.Value)
-        Assert.Equal(400D, f.NumericUpDown37.Value)
-        File.Delete(name)
+    Public Sub Axes_in_any_order_land_in_their_own_axes()
+        For Each order In {"zyx", "zxy"}
+            Dim name = WithLines(Function(t)
+                                     Dim x = t.IndexOf("  x:"), y = t.IndexOf("  y:"), z = t.IndexOf("  z:"), ende = t.IndexOf("i2so:")
+                                     Dim blocks As New Dictionary(Of Char, String) From {{"x"c, t.Substring(x, y - x).Replace("80.000", "90.000")}, {"y"c, t.Substring(y, z - y).Replace("80.000", "70.000")}, {"z"c, t.Substring(z, ende - z)}}
+                                     Return t.Substring(0, x) & String.Concat(order.Select(Function(c) blocks(c))) & t.Substring(ende)
+                                 End Function)
+            Funktionen.read_file(Board.DefaultConfig)
+            Assert.True(Funktionen.read_file(name))
+            Assert.Equal(90D, f.NumericUpDown8.Value)
+            Assert.Equal(400D, f.NumericUpDown5.Value)
+            Assert.Equal(70D, f.NumericUpDown26.Value)
+            Assert.Equal(300D, f.NumericUpDown23.Value)
+            Assert.Equal(400D, f.NumericUpDown37.Value)
+            File.Delete(name)
+        Next
     End Sub
 End Class
