@@ -7,7 +7,7 @@ Imports System.Drawing.Printing
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim merge_title As String = Me.Text
+    Dim orig_title As String = Me.Text
     ''' <summary>
     ''' While True, the port combo handler exits at once, so selecting the saved port during Load
     ''' does not write the setting back.
@@ -17,7 +17,7 @@ Partial Public Class Form1
     ''' Guards the ComboBox18/ComboBox19 handlers against running each other while one resets the
     ''' other.
     ''' </summary>
-    Dim stopmerge As Boolean = False
+    Dim combo_reset_running As Boolean = False
 
     Private components As System.ComponentModel.IContainer
 
@@ -29,7 +29,7 @@ Partial Public Class Form1
         ' The return value is ignored. The tabs stay hidden until a file or the board's
         ' configuration is loaded.
         read_file(Path.Combine(Application.StartupPath, "Garsatragr.yaml"))
-        merge_title = Me.Text
+        orig_title = Me.Text
         Me.Text = Me.Text & "           Noch keine Parameter geladen"
 
         refresh_ports()
@@ -105,10 +105,10 @@ Partial Public Class Form1
         If OpenFileDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             If read_file(OpenFileDialog1.FileName) = False Then
                 MsgBox("Fehler beim laden der Datei")
-                Me.Text = merge_title & "       ###Error###"
+                Me.Text = orig_title & "       ###Error###"
                 Exit Sub
             End If
-            Me.Text = merge_title & "    " & OpenFileDialog1.FileName
+            Me.Text = orig_title & "    " & OpenFileDialog1.FileName
             TabControl1.Visible = True
             ToolStripMenuItem8.Enabled = True
             ToolStripMenuItem3.Enabled = True
@@ -120,7 +120,7 @@ Partial Public Class Form1
         If SaveFileDialog2.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
             save_yaml(SaveFileDialog2.FileName)
-            Me.Text = merge_title & "    " & SaveFileDialog2.FileName
+            Me.Text = orig_title & "    " & SaveFileDialog2.FileName
 
         End If
     End Sub
@@ -222,17 +222,17 @@ Partial Public Class Form1
             If found_ck = False Then
                 MsgBox("Die Konfigurationsdatei wurde nicht gefunden")
             Else
-                Dim file200 As String
+                Dim file_text As String
                 Dim file() As String
-                If fkl.download_to_ram(aktiv_konf, file_size, file200) = False Then MsgBox("Fehler beim Herunterladen") : Exit Sub
+                If fkl.download_to_ram(aktiv_konf, file_size, file_text) = False Then MsgBox("Fehler beim Herunterladen") : Exit Sub
                 ' Try CRLF first. Five or fewer pieces means the board used bare LF, so split
                 ' again on that.
-                file = Split(file200, vbCrLf)
-                If file.Length <= 5 Then file = Split(file200, vbLf)
+                file = Split(file_text, vbCrLf)
+                If file.Length <= 5 Then file = Split(file_text, vbLf)
                 If file.Length <= 5 Then MsgBox("Fehler beim Abruf, Daten inkompatibel") : Exit Sub
 
                 If read_linearray(file) Then
-                    Me.Text = merge_title & "    " & aktiv_konf
+                    Me.Text = orig_title & "    " & aktiv_konf
                     MsgBox("Einstellungen aus: " & aktiv_konf & " erfolgreich geladen")
                 Else
                     MsgBox("Fehler bei der Verarbeitung")
@@ -252,7 +252,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
         If serportname = "" Then
             MsgBox("Bitte vorher Com Port wählen")
             Exit Sub
@@ -279,14 +279,14 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Any change in this box moves ComboBox19 off index 1 to index 0, so the two boxes are never
-    ''' both at 1. stopmerge stops that reset from running the ComboBox19 handler in turn.
+    ''' both at 1. combo_reset_running stops that reset from running the ComboBox19 handler in turn.
     ''' </summary>
     Private Sub ComboBox18_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox18.SelectedIndexChanged
-        If stopmerge = True Then Exit Sub
+        If combo_reset_running = True Then Exit Sub
         If ComboBox19.SelectedIndex = 1 Then
-            stopmerge = True
+            combo_reset_running = True
             ComboBox19.SelectedIndex = 0
-            stopmerge = False
+            combo_reset_running = False
         End If
     End Sub
 
@@ -295,11 +295,11 @@ Partial Public Class Form1
     ''' back to 0.
     ''' </summary>
     Private Sub ComboBox19_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox19.SelectedIndexChanged
-        If stopmerge = True Then Exit Sub
+        If combo_reset_running = True Then Exit Sub
         If ComboBox18.SelectedIndex = 1 Then
-            stopmerge = True
+            combo_reset_running = True
             ComboBox18.SelectedIndex = 0
-            stopmerge = False
+            combo_reset_running = False
         End If
     End Sub
 
