@@ -5,7 +5,7 @@ Public Class Direkt_Upload
     ''' </summary>
     Dim packetbloecke As New List(Of senddata_) ' Liste der Datenbl bei 1024 Byte
     Public name As String
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles tb_filename.TextChanged
+    Private Sub tb_filename_TextChanged(sender As Object, e As EventArgs) Handles tb_filename.TextChanged
         Dim allowed As String = "1234567890.ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz_-" 'erlaubte zeichen
         ' Commas become dots before filtering, so "conf,yaml" turns into "conf.yaml" and is not
         ' stripped to "confyaml".
@@ -43,7 +43,7 @@ Public Class Direkt_Upload
     End Function
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim ser As New Fluidcom
-        Dim filse As New List(Of String) ' list für dateiinhalte
+        Dim file_list As New List(Of String) ' Dateiliste des Boards
         ' Nine matches the progress steps 1 to 9 passed to ref.
         ProgressBar1.Maximum = 9
         If tb_filename.Text = "" Then
@@ -68,28 +68,22 @@ Public Class Direkt_Upload
                 Return
             End If
             ref("Dateiliste abrufen", 2)
-            If ser.get_file_list(filse) Then
+            If ser.get_file_list(file_list) Then
                 Dim datei_da As Boolean = False
                 Dim datei_size_B As Integer
                 Dim file_name As String
-                For Each line In filse
+                For Each line In file_list
                     ' Each list entry is split on a fixed run of spaces, and the second part holds
                     ' "SIZE:" followed by the byte count.
-                    Dim lines() As String = Split(line, "           ")
+                    Dim line_parts() As String = Split(line, "           ")
                     ref("Prüfen ob Datei bereits vorhanden", 3)
 
                     ' The comparison ignores case, and the controller's own spelling is then used
                     ' so the existing file is the one replaced.
-                    If Replace(lines(0), vbLf, "").ToLower = tb_filename.Text.ToLower Then
-                        tb_filename.Text = Replace(lines(0), vbLf, "")
-                        file_name = Replace(lines(0), vbLf, "")
-                        datei_size_B = Replace(lines(1), "SIZE:", "")
-                        Dim anz_blocks As Integer
-                        If datei_size_B Mod 1024 > 0 Then
-                            anz_blocks = (datei_size_B / 1024) + 1
-                        Else
-                            anz_blocks = (datei_size_B / 1024) + 1
-                        End If
+                    If Replace(line_parts(0), vbLf, "").ToLower = tb_filename.Text.ToLower Then
+                        tb_filename.Text = Replace(line_parts(0), vbLf, "")
+                        file_name = Replace(line_parts(0), vbLf, "")
+                        datei_size_B = Replace(line_parts(1), "SIZE:", "")
                         datei_da = True
                     End If
                 Next
@@ -138,7 +132,7 @@ Public Class Direkt_Upload
             ref("Fehler", 0)
             Return
         End If
-        ProgressBar1.Value = 9
+        ProgressBar1.Value = ProgressBar1.Maximum
         Label2.Text = "Fertig"
         Application.DoEvents()
         MsgBox("Upload erfolgreich")
@@ -148,14 +142,7 @@ Public Class Direkt_Upload
         'startet den transfer im modus: rx        1024    filename size
         'send_filename
 
-        Dim erfolg As Boolean
-
-
         Dim alle As Integer
-        Dim datablock As New List(Of Byte())
-        Dim datei_size As Integer = allbytes.Length
-        Dim socketahj As Integer = 0
-        Dim bytes(1023) As Byte
         ' Cleared first so a repeated upload does not send the blocks from the previous run.
         packetbloecke.Clear()
 
@@ -164,9 +151,9 @@ Public Class Direkt_Upload
         If allbytes.Length Mod 1024 > 0 Then
             ' Rounds the block count up. Replacing the comma lets the integer part be split off
             ' under either decimal separator. Example: 2500 bytes gives 2.44, so 2 + 1 = 3 blocks.
-            alle = CInt(Split(Replace(CStr(CDbl(((allbytes.Length) / 1024).ToString)), ",", "."), ".")(0)) + 1
+            alle = CInt(Split(Replace((allbytes.Length / 1024).ToString, ",", "."), ".")(0)) + 1
         Else
-            alle = CInt(((allbytes.Length) / 1024))
+            alle = CInt(allbytes.Length / 1024)
         End If
 
         'alle blöcke erstellen
@@ -208,11 +195,8 @@ Public Class Direkt_Upload
 
             Dim byte_1 As Byte = Convert.ToInt16(Strings.Left(hexcrc, 2), 16)
             Dim byte_2 As Byte = Convert.ToInt16(Strings.Right(hexcrc, 2), 16)
-            Dim bytes_z(1) As Byte
-            bytes_z(0) = byte_1
-            bytes_z(1) = byte_2
-            packetbloecke(i2).crc.Add(bytes_z(0))
-            packetbloecke(i2).crc.Add(bytes_z(1))
+            packetbloecke(i2).crc.Add(byte_1)
+            packetbloecke(i2).crc.Add(byte_2)
         Next
 
         'header und z
@@ -243,8 +227,7 @@ Public Class Direkt_Upload
 
         If nameon_board = "" Then
             MsgBox("Kein Dateiname angegeben")
-            erfolg = False
-            Return erfolg
+            Return False
         End If
 
         If Not nameon_board.ToLower.EndsWith(".yaml") Then
@@ -265,13 +248,7 @@ Public Class Direkt_Upload
         While senddat.done = False
             Threading.Thread.Sleep(50)
         End While
-        If senddat.erg Then
-            erfolg = True
-        Else
-            erfolg = False
-        End If
-
-        Return erfolg
+        Return senddat.erg
     End Function
 
 End Class
