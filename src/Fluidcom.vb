@@ -20,7 +20,7 @@ Public Class Fluidcom
     Private checked_and_union_data As New List(Of Byte())
     Private alldata As New List(Of Byte())
     Private File_list_controller As New List(Of String)
-    Private File_list_strin As String
+    Private File_list_string As String
     ''' <summary>
     ''' This fires when an exchange has not finished within the interval. Waiting loops see cancel
     ''' and return False without closing the port themselves, so this handler closes it.
@@ -89,7 +89,7 @@ Public Class Fluidcom
             Return False
         Else
             ' Board in Statusrückmeldung versetzen
-            mySerialPort.Write(Chr(12))
+            mySerialPort.Write(vbFormFeed)
             sclose()
             Return True
         End If
@@ -104,12 +104,12 @@ Public Class Fluidcom
         Else
             Watchdog_ena(True)
             ' Board in Statusrückmeldung versetzen
-            mySerialPort.Write(Chr(9))
+            mySerialPort.Write(vbTab)
             Threading.Thread.Sleep(100)
 
             Empfangspuffer = ""
             status = "Name der Hauptkonfiguration anfordern"
-            mySerialPort.Write("$config/filename" + Chr(13))
+            mySerialPort.Write("$config/filename" + vbCr)
             Threading.Thread.Sleep(100)
             Do
                 Application.DoEvents()
@@ -119,23 +119,22 @@ Public Class Fluidcom
             ' The name is the text after the first "=" up to the next CR. For example
             ' "...=abc.yaml" followed by CR gives "abc.yaml". A reply without "=" makes the index
             ' (1) throw.
-            Dim dummy As String() = Split(Split(Empfangspuffer, "=")(1), Chr(13))
-            confname = dummy(0)
+            Dim name_parts As String() = Split(Split(Empfangspuffer, "=")(1), vbCr)
+            confname = name_parts(0)
             Empfangspuffer = ""
 
             ' das Verzeichnis abrufen
             Threading.Thread.Sleep(100)
-            mySerialPort.Write("$cd" + Chr(13))
+            mySerialPort.Write("$cd" + vbCr)
             Threading.Thread.Sleep(100)
             Do
                 Application.DoEvents()
                 If cancel = True Then Return False
                 Empfangspuffer += mySerialPort.ReadExisting
-            Loop Until (Empfangspuffer.StartsWith("$cd") And Empfangspuffer.EndsWith("ok" + Chr(13) + Chr(10)))
-            Dim confdata As String = Empfangspuffer
+            Loop Until (Empfangspuffer.StartsWith("$cd") And Empfangspuffer.EndsWith("ok" + vbCrLf))
             ' Because the reply ends with CRLF, the last array element is an empty string. The
             ' echo and "ok" lines are part of the array too.
-            data = Split(confdata, Chr(13) + Chr(10))
+            data = Split(Empfangspuffer, vbCrLf)
 
             Empfangspuffer = ""
             sclose()
@@ -151,12 +150,12 @@ Public Class Fluidcom
         Else
             Watchdog_ena(True)
             ' Board in Statusrückmeldung versetzen
-            mySerialPort.Write(Chr(9))
+            mySerialPort.Write(vbTab)
             Threading.Thread.Sleep(100)
 
             Empfangspuffer = ""
             status = "Datei löschen"
-            mySerialPort.Write("$Localfs/Delete=" + name + Chr(13))
+            mySerialPort.Write("$Localfs/Delete=" + name + vbCr)
             Threading.Thread.Sleep(100)
             Do
                 Application.DoEvents()
@@ -192,12 +191,12 @@ Public Class Fluidcom
             Watchdog_ena(True, 3000)
 
             ' Board in Statusrückmeldung versetzen
-            mySerialPort.Write(Chr(9))
+            mySerialPort.Write(vbTab)
             Threading.Thread.Sleep(200)
 
             Empfangspuffer = ""
             status = "Name der Hauptkonfiguration anfordern"
-            mySerialPort.Write("$config/filename" + Chr(13))
+            mySerialPort.Write("$config/filename" + vbCr)
             Threading.Thread.Sleep(100)
             Do
                 If cancel = True Then Return False
@@ -213,8 +212,8 @@ Public Class Fluidcom
                 End Try
 
             Loop Until Empfangspuffer.Contains("$config/filename") And Empfangspuffer.Contains("ok") And Empfangspuffer.ToLower.Contains("yaml")
-            Dim dummy As String() = Split(Split(Empfangspuffer, "=")(1), Chr(13))
-            name = dummy(0)
+            Dim name_parts As String() = Split(Split(Empfangspuffer, "=")(1), vbCr)
+            name = name_parts(0)
 
 
             sclose()
@@ -230,12 +229,12 @@ Public Class Fluidcom
         Else
             Watchdog_ena(True)
             ' Board in Statusrückmeldung versetzen
-            mySerialPort.Write(Chr(9))
+            mySerialPort.Write(vbTab)
             Threading.Thread.Sleep(100)
 
             Empfangspuffer = ""
             status = "Konfig setzen"
-            mySerialPort.Write("$config/filename=" + name + Chr(13))
+            mySerialPort.Write("$config/filename=" + name + vbCr)
             Threading.Thread.Sleep(100)
             Do
                 Application.DoEvents()
@@ -257,12 +256,12 @@ Public Class Fluidcom
         Else
             Watchdog_ena(True)
             ' Board in Statusrückmeldung versetzen
-            mySerialPort.Write(Chr(9))
+            mySerialPort.Write(vbTab)
             Threading.Thread.Sleep(100)
 
             Empfangspuffer = ""
             status = "neustart"
-            mySerialPort.Write("$bye" + Chr(13))
+            mySerialPort.Write("$bye" + vbCr)
             Threading.Thread.Sleep(100)
             Do
                 Application.DoEvents()
@@ -285,20 +284,20 @@ Public Class Fluidcom
         Else
             Watchdog_ena(True)
             ' Board in Statusrückmeldung versetzen
-            mySerialPort.Write(Chr(9))
+            mySerialPort.Write(vbTab)
             Threading.Thread.Sleep(100)
 
             Empfangspuffer = ""
             status = "Dateiliste Abrufen"
-            mySerialPort.Write("$LocalFS/List" + Chr(13))
+            mySerialPort.Write("$LocalFS/List" + vbCr)
             Threading.Thread.Sleep(100)
             Do
                 Application.DoEvents()
                 If cancel = True Then Return False
                 Empfangspuffer += mySerialPort.ReadExisting
-            Loop Until Empfangspuffer.Contains("$LocalFS/List") And Empfangspuffer.EndsWith("ok" + Chr(13) + Chr(10))
+            Loop Until Empfangspuffer.Contains("$LocalFS/List") And Empfangspuffer.EndsWith("ok" + vbCrLf)
             File_list_controller.Clear()
-            File_list_strin = Empfangspuffer
+            File_list_string = Empfangspuffer
             fill_file_list()
             ' Liste receives the field's own list, not a copy. A later get_file_list clears and
             ' refills what the caller holds.
@@ -312,20 +311,20 @@ Public Class Fluidcom
 
     End Function
     Private Sub fill_file_list()
-        Dim dummy As String()
+        Dim lines As String()
 
-        dummy = Split(File_list_strin, Chr(13))
-        For Each item In dummy
+        lines = Split(File_list_string, vbCr)
+        For Each item In lines
             ' Only lines containing "[FILE: " are kept. The brackets are removed and "|" is
             ' widened to spaces for display.
             If item.Contains("[FILE: ") Then
                 Dim n As String = item
                 n = Replace(n, "[FILE: ", "")
                 n = Replace(n, "]", "")
-                n = Replace(n, Chr(13), "")
+                n = Replace(n, vbCr, "")
                 ' The first file line can still carry the echoed command and its LF. That prefix
                 ' is removed here.
-                n = Replace(n, "$LocalFS/List" + Chr(10), "")
+                n = Replace(n, "$LocalFS/List" + vbLf, "")
                 n = Replace(n, "|", "           ")
                 File_list_controller.Add(n)
             End If
@@ -354,7 +353,7 @@ Public Class Fluidcom
             ' separators, so the length of the prefix varies. The board file name follows
             ' directly.
             Dim download_file As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Garsatra\" & Now.Year & Now.Month & Now.Day & "-" & Now.Hour & Now.Minute & Now.Second & nameonboard
-            If check_received_data2(download_file, filesize) Then
+            If check_received_data_to_file(download_file, filesize) Then
                 Return True
             Else
                 Return False
@@ -375,9 +374,7 @@ Public Class Fluidcom
         System.Threading.Thread.Sleep(50)
         If xm.erg = True Then
             alldata = xm.empfangene_Daten
-            Dim rxdata As String = Nothing
-            If check_received_data3(rxdata, filesize) Then
-                data_from_board = rxdata
+            If check_received_data_to_string(data_from_board, filesize) Then
                 Return True
             Else
                 Return False
@@ -392,7 +389,7 @@ Public Class Fluidcom
     ''' each. It joins the payloads, removes the bytes of value 26 at the end, and requires
     ''' exactly bytecnt bytes. Then it writes filenamesv and checks the written length.
     ''' </summary>
-    Private Function check_received_data2(filenamesv As String, bytecnt As Integer) As Boolean
+    Private Function check_received_data_to_file(filenamesv As String, bytecnt As Integer) As Boolean
         checked_and_union_data.Clear()
         Dim ready As Boolean = False
         Dim combined_data As New List(Of Byte)
@@ -412,13 +409,13 @@ Public Class Fluidcom
 
                     ' The 1024 payload bytes start at i. A stream that ends early makes the
                     ' indexer throw ArgumentOutOfRangeException.
-                    Dim dummy(1023) As Byte
+                    Dim block_data(1023) As Byte
                     Dim check_c As String
                     For c As Integer = 0 To 1023
-                        dummy(c) = combined_data(i + c)
+                        block_data(c) = combined_data(i + c)
                     Next
 
-                    check_c = (Format(crc16.ComputeCheckSum(dummy), "X2"))
+                    check_c = (Format(crc16.ComputeCheckSum(block_data), "X2"))
                     ' "X2" gives at least two digits. Padding to four lets Left and Right take the
                     ' high and low byte. For example, 0x3A7 becomes "03A7", so t1 = 0x03 and t2 =
                     ' 0xA7.
@@ -430,14 +427,14 @@ Public Class Fluidcom
 
                     ' The CRC follows the payload, high byte first.
                     If combined_data(i + 1024) = t1 And combined_data(i + 1025) = t2 Then
-                        checked_and_union_data.Add(dummy)
+                        checked_and_union_data.Add(block_data)
                         cntnext = cntnext + 1
                         ' This skips most of the payload so its bytes are not tested as a header.
                         ' With the header at 0–2, the data is at 3–1026, the CRC at 1027–1028 and
                         ' the next header at 1029. The scan resumes at i = 1004 and matches at i =
                         ' 1032.
                         i = i + 1000
-                        If dummy(1023) = 26 Then
+                        If block_data(1023) = 26 Then
                             ready = True
                             Exit For
                         End If
@@ -462,21 +459,21 @@ Public Class Fluidcom
                     Exit For
                 End If
             Next
-            Dim nocrc_zeitz As Byte() = fulsizedata.ToArray
+            Dim nocrc_data As Byte() = fulsizedata.ToArray
             ' On a size mismatch nothing is written.
-            If nocrc_zeitz.Count = bytecnt Then
+            If nocrc_data.Count = bytecnt Then
                 status = "Daten wurden erfolgreich geprüft"
             Else
                 Return False
             End If
 
-            File.WriteAllBytes(filenamesv, nocrc_zeitz)
+            File.WriteAllBytes(filenamesv, nocrc_data)
 
 
 
             If File.Exists(filenamesv) Then
                 ' Reading the file back confirms the full length reached the disk.
-                If File.ReadAllBytes(filenamesv).Count = nocrc_zeitz.Count Then
+                If File.ReadAllBytes(filenamesv).Count = nocrc_data.Count Then
                     status = filenamesv + " erfolgreich gespeichert"
 
                 Else
@@ -495,10 +492,10 @@ Public Class Fluidcom
 
 
     ''' <summary>
-    ''' This runs the same block parsing as check_received_data2. It decodes the result as UTF-8
-    ''' into readdata instead of writing a file.
+    ''' This runs the same block parsing as check_received_data_to_file. It decodes the result as
+    ''' UTF-8 into readdata instead of writing a file.
     ''' </summary>
-    Private Function check_received_data3(ByRef readdata As String, bytecnt As Integer) As Boolean
+    Private Function check_received_data_to_string(ByRef readdata As String, bytecnt As Integer) As Boolean
         checked_and_union_data.Clear()
         Dim ready As Boolean = False
         Dim combined_data As New List(Of Byte)
@@ -514,13 +511,13 @@ Public Class Fluidcom
             If combined_data(i - 3) = 2 And combined_data(i - 2) = cntnext Mod 256 And combined_data(i - 1) = 255 - cntnext Mod 256 Then
                 If i >= 3 Then
 
-                    Dim dummy(1023) As Byte
+                    Dim block_data(1023) As Byte
                     Dim check_c As String
                     For c As Integer = 0 To 1023
-                        dummy(c) = combined_data(i + c)
+                        block_data(c) = combined_data(i + c)
                     Next
 
-                    check_c = (Format(crc16.ComputeCheckSum(dummy), "X2"))
+                    check_c = (Format(crc16.ComputeCheckSum(block_data), "X2"))
                     If check_c.Length = 3 Then check_c = "0" + check_c
                     If check_c.Length = 2 Then check_c = "00" + check_c
                     Dim t1, t2 As Byte
@@ -528,10 +525,10 @@ Public Class Fluidcom
                     t2 = Convert.ToInt16(Right(check_c, 2), 16)
 
                     If combined_data(i + 1024) = t1 And combined_data(i + 1025) = t2 Then
-                        checked_and_union_data.Add(dummy)
+                        checked_and_union_data.Add(block_data)
                         cntnext = cntnext + 1
                         i = i + 1000
-                        If dummy(1023) = 26 Then
+                        If block_data(1023) = 26 Then
                             ready = True
                             Exit For
                         End If
@@ -556,12 +553,12 @@ Public Class Fluidcom
                     Exit For
                 End If
             Next
-            Dim nocrc_zeitz As Byte() = fulsizedata.ToArray
-            If nocrc_zeitz.Count = bytecnt Then
+            Dim nocrc_data As Byte() = fulsizedata.ToArray
+            If nocrc_data.Count = bytecnt Then
                 status = "Daten wurden erfolgreich geprüft"
                 ' Multi-byte UTF-8 characters decode correctly only because the exact byte count
                 ' has already been confirmed.
-                readdata = Text.Encoding.UTF8.GetString(nocrc_zeitz)
+                readdata = Text.Encoding.UTF8.GetString(nocrc_data)
                 Return True
             Else
                 Return False
