@@ -46,7 +46,7 @@ Public Class Testkonsole
         ' Only the tick handler stops the transfer loops. It sets cancel_, and every wait in the
         ' worker ends on that flag.
         watchdog.Interval = 15000
-        setlblTxt2("", Label1)
+        setlblTxt("", Label1)
 
 
     End Sub
@@ -64,7 +64,7 @@ Public Class Testkonsole
         Console.WriteLine("Data Received:")
         Console.Write(indata)
 
-        setTxt2(TextBox1.Text + indata, TextBox1)
+        setTxt(TextBox1.Text + indata, TextBox1)
         input = input + indata
     End Sub
 
@@ -80,7 +80,7 @@ Public Class Testkonsole
         Dim indata As String = CType(sender, SerialPort).ReadExisting()
 
 
-        setTxt2(TextBox1.Text + indata, TextBox1)
+        setTxt(TextBox1.Text + indata, TextBox1)
         input = input + indata
 
         If input.ToLower.Contains("error") Then
@@ -163,7 +163,7 @@ Public Class Testkonsole
         AddHandler mySerialPort.DataReceived, AddressOf DataReceivedHandler
     End Sub
     Private Sub Testkonsole_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        mySerialPort.Write(Chr(12))
+        mySerialPort.Write(vbFormFeed)
 
         mySerialPort.Close()
     End Sub
@@ -172,11 +172,11 @@ Public Class Testkonsole
         mySerialPort.Write("$LocalFS/List" & vbCr)
     End Sub
 
-    Private Delegate Sub setlblTxtInvoker2(ByVal text As String, ByVal lbl As Label)
-    Private Sub setlblTxt2(text As String, lbl As Label)
+    Private Delegate Sub setlblTxtInvoker(ByVal text As String, ByVal lbl As Label)
+    Private Sub setlblTxt(text As String, lbl As Label)
 
         If lbl.InvokeRequired Then
-            Dim d As New setlblTxtInvoker2(AddressOf setlblTxt2)
+            Dim d As New setlblTxtInvoker(AddressOf setlblTxt)
             lbl.Invoke(d, New Object() {text, lbl})
 
         Else
@@ -188,11 +188,11 @@ Public Class Testkonsole
     End Sub
 
 
-    Private Delegate Sub settbTxtInvoker2(ByVal text As String, ByVal box As TextBox)
-    Private Sub setTxt2(text As String, box As TextBox)
+    Private Delegate Sub settbTxtInvoker(ByVal text As String, ByVal box As TextBox)
+    Private Sub setTxt(text As String, box As TextBox)
 
         If box.InvokeRequired Then
-            Dim d As New settbTxtInvoker2(AddressOf setTxt2)
+            Dim d As New settbTxtInvoker(AddressOf setTxt)
             box.Invoke(d, New Object() {text, box})
 
         Else
@@ -386,7 +386,7 @@ Public Class Testkonsole
 
 
             togglebuttons(True)
-            setlblTxt2("", Label1)
+            setlblTxt("", Label1)
 
         End If
 
@@ -419,9 +419,9 @@ Public Class Testkonsole
     Private Sub fill_file_list()
         ' Splitting on CR leaves the LF of each CRLF at the start of the next line. It is removed
         ' below, after the echoed command, as Mono's list box shows it as a line break.
-        Dim Befehle() As String = Split(File_list_controller(0), vbCr, , CompareMethod.Binary)
+        Dim zeilen() As String = Split(File_list_controller(0), vbCr, , CompareMethod.Binary)
         setlbxclear("kill", ListBox1)
-        For Each zeile As String In Befehle
+        For Each zeile As String In zeilen
             If zeile.Contains("[FILE: ") Then
                 Dim dateiname As String
                 dateiname = Replace(zeile, "[FILE: ", "", 1, , CompareMethod.Binary)
@@ -528,10 +528,10 @@ Public Class Testkonsole
 
         Next
 
-        Dim oneb(1) As Byte
+        Dim eot(1) As Byte
         ' 0x04 is EOT, which ends the XModem transfer after the last packet.
-        oneb(0) = &H4
-        mySerialPort.Write(oneb, 0, 1)
+        eot(0) = &H4
+        mySerialPort.Write(eot, 0, 1)
 
         setpgb(ProgressBar1.Value + 1, ProgressBar1)
         cancel_ = False
@@ -557,7 +557,7 @@ abbruch:
         watchdog.Enabled = False
 
         togglebuttons(True)
-        setlblTxt2("", Label1)
+        setlblTxt("", Label1)
 
 
     End Sub
@@ -572,20 +572,18 @@ abbruch:
     End Sub
     Private Sub togglebuttons(bool_ As Boolean)
 
-        ' Page 1 is the console and page 0 is file management, because TabPage2 was added to the
-        ' tab control first.
-        For Each btn As Control In TabControl1.TabPages(1).Controls
+        For Each btn As Control In TabPage1.Controls
 
             If TypeOf btn Is Button Then
-                setbtn(bool_, CType(btn, Button))
+                setbtn(bool_, btn)
 
             End If
 
         Next
-        For Each btn As Control In TabControl1.TabPages(0).Controls
+        For Each btn As Control In TabPage2.Controls
 
             If TypeOf btn Is Button Then
-                setbtn(bool_, CType(btn, Button))
+                setbtn(bool_, btn)
 
             End If
 
@@ -645,15 +643,13 @@ abbruch:
             ProgressBar1.Visible = True
             togglebuttons(False)
 
-            setlblTxt2("Übertragung wird initialisiert", Label1)
+            setlblTxt("Übertragung wird initialisiert", Label1)
 
 
             Dim data_to_send() As Byte = File.ReadAllBytes(Form1.OpenFileDialog1.FileName)
 
-            Dim returned_bytedata As New List(Of Byte())
             Dim filesize As Integer = data_to_send.Length
 
-            Dim oneblock(1023) As Byte
 
             packetbloecke.Clear()
 
@@ -664,7 +660,7 @@ abbruch:
             ' become dots, so both decimal separators work. For example, 2500 bytes gives "2.44",
             ' then 2, plus 1 for 3 blocks. An exact multiple such as 2048 gives 2.
             If (data_to_send.Length Mod 1024) > 0 Then
-                blocks_required = CInt(Split(Replace(CDbl((filesize / 1024).ToString), ",", "."), ".")(0)) + 1
+                blocks_required = CInt(Split(Replace((filesize / 1024).ToString, ",", "."), ".")(0)) + 1
             Else
                 blocks_required = filesize / 1024
             End If
@@ -709,11 +705,8 @@ abbruch:
                 Dim crc_upper As Byte = Convert.ToInt16(Strings.Left(crc_, 2), 16)
                 Dim crc_lower As Byte = Convert.ToInt16(Strings.Right(crc_, 2), 16)
 
-                Dim crc_values(1) As Byte
-                crc_values(0) = crc_upper
-                crc_values(1) = crc_lower
-                packetbloecke(g1).crc.Add(crc_values(0))
-                packetbloecke(g1).crc.Add(crc_values(1))
+                packetbloecke(g1).crc.Add(crc_upper)
+                packetbloecke(g1).crc.Add(crc_lower)
 
 
             Next
@@ -752,7 +745,7 @@ abbruch:
             nameon_board = InputBox("Dateiname auf dem Board?", "Name zum speichern eingeben:", "")
 
             If nameon_board = "" Then
-                setlblTxt2("", Label1)
+                setlblTxt("", Label1)
                 togglebuttons(True)
                 mySerialPort.Open()
                 Exit Sub
@@ -780,7 +773,7 @@ abbruch:
             ' Runs on the UI thread with no message loop, so the label and bar are refreshed by
             ' hand.
             While senden.done = False
-                setlblTxt2(senden.Status, Label1)
+                setlblTxt(senden.Status, Label1)
                 setpgb(senden.progress, ProgressBar1)
                 Label1.Refresh()
                 ProgressBar1.Refresh()
@@ -810,7 +803,7 @@ abbruch:
 
                 cancel_ = False
                 togglebuttons(False)
-                setlblTxt2("Download wird initialisiert", Label1)
+                setlblTxt("Download wird initialisiert", Label1)
 
                 ProgressBar1.Maximum = 10
 
@@ -840,13 +833,13 @@ abbruch:
 
                 empfangen.receive_file()
                 While empfangen.done = False
-                    setlblTxt2(empfangen.Status, Label1)
+                    setlblTxt(empfangen.Status, Label1)
                     setpgb(empfangen.progress, ProgressBar1)
                     Label1.Refresh()
                     ProgressBar1.Refresh()
                     Threading.Thread.Sleep(0)
                 End While
-                setlblTxt2(empfangen.Status, Label1)
+                setlblTxt(empfangen.Status, Label1)
                 setpgb(empfangen.progress, ProgressBar1)
                 Label1.Refresh()
                 ProgressBar1.Refresh()
@@ -856,12 +849,12 @@ abbruch:
                     alldata = empfangen.empfangene_Daten
                     Filenametosave = Form1.SaveFileDialog2.FileName
 
-                    check_received_data2(Form1.SaveFileDialog2.FileName, CType(Replace(File_Data(1), "SIZE:", "", 1, , CompareMethod.Binary), Integer))
+                    check_received_data_to_file(Form1.SaveFileDialog2.FileName, CType(Replace(File_Data(1), "SIZE:", "", 1, , CompareMethod.Binary), Integer))
                 End If
 
 
-                ' Runs after every outcome of check_received_data2, including its early False
-                ' returns, which do not reset the buttons themselves.
+                ' Runs after every outcome of check_received_data_to_file, including its early
+                ' False returns, which do not reset the buttons themselves.
                 togglebuttons(True)
 
                 mySerialPort.Open()
@@ -881,7 +874,7 @@ abbruch:
     End Sub
 
 
-    Private Function check_received_data2(filenamesv As String, bytecnt As Integer) As Boolean
+    Private Function check_received_data_to_file(filenamesv As String, bytecnt As Integer) As Boolean
 
         checked_and_union_data.Clear()
 
@@ -961,10 +954,10 @@ abbruch:
             ' The listed size is the only end-to-end check. When the lengths differ, nothing is
             ' written.
             If zusammengesetzte_daten.Count = bytecnt Then
-                setlblTxt2("Daten erfolgreich wurde geprüft", Label1)
+                setlblTxt("Daten erfolgreich wurde geprüft", Label1)
 
             Else
-                setlblTxt2("Fehler bei der Datenprüfung, vorgang abgebrochen", Label1)
+                setlblTxt("Fehler bei der Datenprüfung, vorgang abgebrochen", Label1)
                 Return False
 
             End If
@@ -975,15 +968,15 @@ abbruch:
 
                 ' Reads the file back and compares only its length with what was written.
                 If File.ReadAllBytes(filenamesv).Count = zusammengesetzte_daten.Count Then
-                    setlblTxt2(filenamesv & " erfolgreich gespeichert", Label1)
+                    setlblTxt(filenamesv & " erfolgreich gespeichert", Label1)
                 Else
 
-                    setlblTxt2("Fehler beim speichern", Label1)
+                    setlblTxt("Fehler beim speichern", Label1)
                     Return False
 
                 End If
             Else
-                setlblTxt2("Fehler beim speichern", Label1)
+                setlblTxt("Fehler beim speichern", Label1)
                 Return False
 
             End If
@@ -992,8 +985,8 @@ abbruch:
             ProgressBar1.Refresh()
             ProgressBar1.Refresh()
 
-            TabControl1.TabPages(1).Refresh()
-            TabControl1.TabPages(0).Refresh()
+            TabPage1.Refresh()
+            TabPage2.Refresh()
             ' This code runs on the UI thread, so pending paints are processed before the fixed
             ' 1.5-second wait of 30 steps of 50 ms.
             Windows.Forms.Application.DoEvents()
@@ -1009,7 +1002,7 @@ abbruch:
             togglebuttons(True)
 
         Else
-            setlblTxt2("Fehler bei der Datenprüfung, vorgang abgebrochen", Label1)
+            setlblTxt("Fehler bei der Datenprüfung, vorgang abgebrochen", Label1)
             Return False
         End If
         Return True
@@ -1025,8 +1018,7 @@ abbruch:
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
-        ' Index 1 is the console page.
-        If TabControl1.SelectedIndex = 1 Then
+        If TabControl1.SelectedTab Is TabPage1 Then
             TextBox1.ScrollToCaret()
         End If
 

@@ -74,7 +74,7 @@ Public Class BoardTests
             board.WaitFor(Function() xm.done)
             Dim konsole As New Testkonsole, ziel = Path.GetTempFileName()
             GetType(Testkonsole).GetField("alldata", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(konsole, xm.empfangene_Daten)
-            GetType(Testkonsole).GetMethod("check_received_data2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(konsole, {ziel, 1000})
+            GetType(Testkonsole).GetMethod("check_received_data_to_file", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(konsole, {ziel, 1000})
             Assert.Equal(inhalt, File.ReadAllText(ziel))
             File.Delete(ziel)
         End Using
