@@ -4,8 +4,8 @@ Imports System.ComponentModel
 
 Public Class XModem
     Public mySerialPort As New MonoSerialPort(serportname)
-    Private WithEvents bgw As New BackgroundWorker
-    Private WithEvents bgw2 As New BackgroundWorker
+    Private WithEvents bgw_send As New BackgroundWorker
+    Private WithEvents bgw_receive As New BackgroundWorker
 
     Dim Empfangspuffer As String
     Dim packetbloecke As New List(Of senddata_)
@@ -28,13 +28,13 @@ Public Class XModem
 
     Public empfangene_Daten As New List(Of Byte())
 
-    Private Sub bgw_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgw.DoWork
+    Private Sub bgw_send_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgw_send.DoWork
 
-        Dim anzahl_dateien As Integer
-        Dim aktuelle_datei As Integer
+        Dim anzahl_bloecke As Integer
+        Dim aktueller_block As Integer
         erg = False
         ' Tab aussenden
-        mySerialPort.Write(Chr(9))
+        mySerialPort.Write(vbTab)
         Thread.Sleep(100)
 
         Status = "Datenempfang anfordern"
@@ -74,14 +74,14 @@ Public Class XModem
         Loop
 Weiter:
         Dim empfangs_erg As Boolean = False
-        anzahl_dateien = packetbloecke.Count
+        anzahl_bloecke = packetbloecke.Count
 
         For Each i As senddata_ In packetbloecke
-            aktuelle_datei += 1
+            aktueller_block += 1
             empfangs_erg = False
             ' Sends the same block up to five times and stops early once an ACK is found.
             For j = 0 To 4
-                Status = "Sende Datenpaket " & aktuelle_datei & "/" & anzahl_dateien
+                Status = "Sende Datenpaket " & aktueller_block & "/" & anzahl_bloecke
                 If cancel Then
                     Exit Sub
                 End If
@@ -174,7 +174,7 @@ Weiter3:
 
     ''' <summary>
     ''' Returns before the transfer ends. Callers follow done, erg, progress and Status while
-    ''' bgw runs.
+    ''' bgw_send runs.
     ''' </summary>
     Public Function send_file() As Boolean
         mySerialPort.BaudRate = 115200
@@ -198,7 +198,7 @@ Weiter3:
         watchdog.Interval = 20000 + packetbloecke.Count * 1000 ' 20 sekunden + 1 je Block
         watchdog.Start()
 
-        bgw.RunWorkerAsync()
+        bgw_send.RunWorkerAsync()
 
     End Function
 
@@ -221,10 +221,10 @@ Weiter3:
 
         watchdog.Interval = 20000 ' 20 sekunden
         watchdog.Start()
-        bgw2.RunWorkerAsync()
+        bgw_receive.RunWorkerAsync()
     End Function
 
-    Private Sub bgw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgw.RunWorkerCompleted
+    Private Sub bgw_send_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgw_send.RunWorkerCompleted
 
         ' Closes the port if the worker left it open, for example after leaving early on
         ' cancel.
@@ -247,10 +247,10 @@ Weiter3:
         done = True
     End Sub
 
-    Private Sub bgw2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgw2.DoWork
-        Dim anzahl_dateien As Integer
+    Private Sub bgw_receive_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgw_receive.DoWork
+        Dim anzahl_pakete As Integer
         'sendung starten
-        mySerialPort.Write(Chr(9))
+        mySerialPort.Write(vbTab)
         Thread.Sleep(100)
 
         'Check if FluidNC is in idle state
@@ -332,8 +332,8 @@ Weiter3:
         mySerialPort.Write("C")
         Thread.Sleep(100)
         ' Two bytes are allocated, but only the ACK at index 0 is ever written.
-        Dim empfangs_err(1) As Byte
-        empfangs_err(0) = 6 ' positive rückmeldung
+        Dim ack(1) As Byte
+        ack(0) = 6 ' positive rückmeldung
 
         Dim anzahl As Integer
         Do
@@ -349,9 +349,9 @@ Weiter3:
                 empfangene_Daten.Add(empfang1)
                 Thread.Sleep(10)
                 ' ACK for the stored chunk, which asks the controller for the next one.
-                mySerialPort.Write(empfangs_err, 0, 1) ' senden, bereit
-                anzahl_dateien += 1
-                Status = "Datenpaket empfangen, gesamt: " & anzahl_dateien
+                mySerialPort.Write(ack, 0, 1) ' senden, bereit
+                anzahl_pakete += 1
+                Status = "Datenpaket empfangen, gesamt: " & anzahl_pakete
                 progress += 1
             ElseIf anzahl <= 4 Then
                 Dim empfang1(anzahl - 1) As Byte
@@ -372,7 +372,7 @@ Weiter3:
         Status = "Ende der Übermittlung"
         Thread.Sleep(50)
         ' ACK for the EOT, which ends the transfer on the controller side.
-        mySerialPort.Write(empfangs_err, 0, 1)
+        mySerialPort.Write(ack, 0, 1)
         Thread.Sleep(50)
         Status = "Warten auf Rückmeldung vom Controller"
         Do
@@ -409,7 +409,7 @@ abbruch:
         watchdog.Enabled = False
     End Sub
 
-    Private Sub bgw2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgw2.RunWorkerCompleted
+    Private Sub bgw_receive_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgw_receive.RunWorkerCompleted
         If mySerialPort.IsOpen = True Then
             mySerialPort.Close()
         End If
