@@ -271,34 +271,34 @@ Public Class Funktionen
         End If
         ' The table is rebuilt on every call. Clear removes only rows, so the two columns are
         ' dropped and added again.
-        s_m.Clear()
+        speed_map_table.Clear()
         ' On the first call the columns do not exist yet, and Remove throws for an unknown name.
         ' The Try swallows that. Both columns are always added together, so either both exist or
         ' neither does.
         Try
-            s_m.Columns.Remove("S-Wert")
-            s_m.Columns.Remove("Leistung(%)")
+            speed_map_table.Columns.Remove("S-Wert")
+            speed_map_table.Columns.Remove("Leistung(%)")
         Catch ex As Exception
 
         End Try
         ' Columns added without a type hold strings, so the numbers from Val are stored as text.
-        s_m.Columns.Add("S-Wert")
-        s_m.Columns.Add("Leistung(%)")
+        speed_map_table.Columns.Add("S-Wert")
+        speed_map_table.Columns.Add("Leistung(%)")
         For Each item As String In allgemein.speed_map
             ' Each speed_map entry is split at "=", and "%" is removed from the right part. For
             ' example, "500=50%" becomes the row {"500", "50"}. An entry without "=" has no
             ' substring(1) and throws IndexOutOfRangeException.
             Dim substring() As String = Split(item, "=")
-            s_m.Rows.Add(New String() {Val(substring(0)), Val(Replace(substring(1), "%", ""))})
+            speed_map_table.Rows.Add(New String() {Val(substring(0)), Val(Replace(substring(1), "%", ""))})
         Next
         ' A copy each time: Mono's grid does not follow the rebuilt columns of a table it is bound to.
-        Form1.DataGridView1.DataSource = s_m.Copy()
+        Form1.DataGridView1.DataSource = speed_map_table.Copy()
         ' ComboBox18 is set to 0 for a reset pin on gpio.25 and to 1 for a fire button on gpio.25.
         ' The check below runs afterwards, so when both pins contain gpio.25 the fire button wins
         ' with index 1.
         If allgemein.Reset_pin.Contains("gpio.25") Then
             Form1.ComboBox18.SelectedIndex = 0
-        ElseIf allgemein.Reset_pin.Contains("NO_PIN") And allgemein.Firebutton_pin.Contains("gpio.25") Then
+        ElseIf allgemein.Reset_pin.Contains(No_pin) And allgemein.Firebutton_pin.Contains("gpio.25") Then
             Form1.ComboBox18.SelectedIndex = 1
         End If
         If allgemein.Firebutton_pin.Contains("gpio.25") Then

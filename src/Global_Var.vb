@@ -17,7 +17,7 @@ Module Global_Var
     ''' <summary>
     ''' Named speed_map to match the allgemein_ property. It starts with no columns and no rows.
     ''' </summary>
-    Public s_m As New DataTable("speed_map")
+    Public speed_map_table As New DataTable("speed_map")
 
     ''' <summary>
     ''' A full pin specification: the pin name, then colon-separated attributes.

@@ -34,8 +34,7 @@ Public Class lizenz
     End Sub
 
     Private Sub lizenz_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim lizenzText As String = My.Resources.Lizenz
-        RichTextBox1.Text = lizenzText
+        RichTextBox1.Text = My.Resources.Lizenz
 
     End Sub
 End Class

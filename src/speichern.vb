@@ -86,25 +86,25 @@ Public Class speichern
         'Actions
         filedata = Replace(filedata, "$must_home$", Replace(Form1.ComboBox14.Text, ",", "."))
 
-        Dim ss As String
+        Dim speed_map_text As String
 
         ' The last grid row is never read. Rows 0 to RowCount - 2 become the speed map entries in
         ' grid order.
         For n = 0 To Form1.DataGridView1.RowCount - 2
-            Dim pin As String = Form1.DataGridView1.Rows(n).Cells(0).Value.ToString
-            Dim mult As String = Form1.DataGridView1.Rows(n).Cells(1).Value.ToString
+            Dim s_wert As String = Form1.DataGridView1.Rows(n).Cells(0).Value.ToString
+            Dim leistung As String = Form1.DataGridView1.Rows(n).Cells(1).Value.ToString
             ' Only the final entry read goes without the trailing space, so the map has no space
             ' at its end.
             If n <> Form1.DataGridView1.RowCount - 2 Then
-                ss = ss & pin & "=" & mult & "% "
+                speed_map_text = speed_map_text & s_wert & "=" & leistung & "% "
             Else
-                ss = ss & pin & "=" & mult & "%"
+                speed_map_text = speed_map_text & s_wert & "=" & leistung & "%"
             End If
         Next
 
         ' With rows (0, 0) and (1000, 100) the map becomes "0=0% 1000=100%". A comma inside a cell
         ' value is turned into a dot here as well.
-        filedata = Replace(filedata, "$speed_map$", Replace(ss, ",", "."))
+        filedata = Replace(filedata, "$speed_map$", Replace(speed_map_text, ",", "."))
 
         ' Each Replace fills every occurrence of a placeholder, so the first value written for
         ' $reset_pin$ or $fire_pin$ wins and later Replace calls for it find nothing. Index 0 here
@@ -147,12 +147,9 @@ Public Class speichern
         ' up as LF only.
         filedata = Replace(filedata, vbCrLf, vbLf)
 
-        Dim filename1 As String
-        filename1 = filename
-
         ' This StreamWriter constructor overwrites an existing file and writes UTF-8 without a
         ' byte order mark.
-        Dim objWriter As New System.IO.StreamWriter(filename1)
+        Dim objWriter As New System.IO.StreamWriter(filename)
         objWriter.Write(filedata)
         objWriter.Close()
 
@@ -236,19 +233,19 @@ Public Class speichern
         'Actions
         yamldata = Replace(yamldata, "$must_home$", Replace(Form1.ComboBox14.Text, ",", "."))
 
-        Dim ss As String
+        Dim speed_map_text As String
 
         For n = 0 To Form1.DataGridView1.RowCount - 2
-            Dim pin As String = Form1.DataGridView1.Rows(n).Cells(0).Value.ToString
-            Dim mult As String = Form1.DataGridView1.Rows(n).Cells(1).Value.ToString
+            Dim s_wert As String = Form1.DataGridView1.Rows(n).Cells(0).Value.ToString
+            Dim leistung As String = Form1.DataGridView1.Rows(n).Cells(1).Value.ToString
             If n <> Form1.DataGridView1.RowCount - 2 Then
-                ss = ss & pin & "=" & mult & "% "
+                speed_map_text = speed_map_text & s_wert & "=" & leistung & "% "
             Else
-                ss = ss & pin & "=" & mult & "%"
+                speed_map_text = speed_map_text & s_wert & "=" & leistung & "%"
             End If
         Next
 
-        yamldata = Replace(yamldata, "$speed_map$", Replace(ss, ",", "."))
+        yamldata = Replace(yamldata, "$speed_map$", Replace(speed_map_text, ",", "."))
 
         If Form1.ComboBox18.SelectedIndex = 0 Then
             yamldata = Replace(yamldata, "$reset_pin$", Global_Var.Reset_port)
