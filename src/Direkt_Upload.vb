@@ -193,10 +193,10 @@ Public Class Direkt_Upload
                 hexcrc = "00" & hexcrc
             End If
 
-            Dim byte_1 As Byte = Convert.ToInt16(Strings.Left(hexcrc, 2), 16)
-            Dim byte_2 As Byte = Convert.ToInt16(Strings.Right(hexcrc, 2), 16)
-            packetbloecke(i2).crc.Add(byte_1)
-            packetbloecke(i2).crc.Add(byte_2)
+            Dim crc_upper As Byte = Convert.ToInt16(Strings.Left(hexcrc, 2), 16)
+            Dim crc_lower As Byte = Convert.ToInt16(Strings.Right(hexcrc, 2), 16)
+            packetbloecke(i2).crc.Add(crc_upper)
+            packetbloecke(i2).crc.Add(crc_lower)
         Next
 
         'header und z

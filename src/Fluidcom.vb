@@ -417,16 +417,16 @@ Public Class Fluidcom
 
                     check_c = (Format(crc16.ComputeCheckSum(block_data), "X2"))
                     ' "X2" gives at least two digits. Padding to four lets Left and Right take the
-                    ' high and low byte. For example, 0x3A7 becomes "03A7", so t1 = 0x03 and t2 =
-                    ' 0xA7.
+                    ' high and low byte. For example, 0x3A7 becomes "03A7", so crc_upper = 0x03 and
+                    ' crc_lower = 0xA7.
                     If check_c.Length = 3 Then check_c = "0" + check_c
                     If check_c.Length = 2 Then check_c = "00" + check_c
-                    Dim t1, t2 As Byte
-                    t1 = Convert.ToInt16(Left(check_c, 2), 16)
-                    t2 = Convert.ToInt16(Right(check_c, 2), 16)
+                    Dim crc_upper, crc_lower As Byte
+                    crc_upper = Convert.ToInt16(Left(check_c, 2), 16)
+                    crc_lower = Convert.ToInt16(Right(check_c, 2), 16)
 
                     ' The CRC follows the payload, high byte first.
-                    If combined_data(i + 1024) = t1 And combined_data(i + 1025) = t2 Then
+                    If combined_data(i + 1024) = crc_upper And combined_data(i + 1025) = crc_lower Then
                         checked_and_union_data.Add(block_data)
                         cntnext = cntnext + 1
                         ' This skips most of the payload so its bytes are not tested as a header.
@@ -520,11 +520,11 @@ Public Class Fluidcom
                     check_c = (Format(crc16.ComputeCheckSum(block_data), "X2"))
                     If check_c.Length = 3 Then check_c = "0" + check_c
                     If check_c.Length = 2 Then check_c = "00" + check_c
-                    Dim t1, t2 As Byte
-                    t1 = Convert.ToInt16(Left(check_c, 2), 16)
-                    t2 = Convert.ToInt16(Right(check_c, 2), 16)
+                    Dim crc_upper, crc_lower As Byte
+                    crc_upper = Convert.ToInt16(Left(check_c, 2), 16)
+                    crc_lower = Convert.ToInt16(Right(check_c, 2), 16)
 
-                    If combined_data(i + 1024) = t1 And combined_data(i + 1025) = t2 Then
+                    If combined_data(i + 1024) = crc_upper And combined_data(i + 1025) = crc_lower Then
                         checked_and_union_data.Add(block_data)
                         cntnext = cntnext + 1
                         i = i + 1000

@@ -211,11 +211,11 @@ Partial Public Class Form1
                 ' Each list line holds the file name and "SIZE:n", separated by this exact run of
                 ' spaces. The name loses its line feed before the compare. If several entries
                 ' match, the last one's size is used.
-                Dim txt_size = Split(line, "           ")
-                If Replace(txt_size(0), vbLf, "") = aktiv_konf Then
-                    Replace(txt_size(0), vbLf, "")
+                Dim line_parts = Split(line, "           ")
+                If Replace(line_parts(0), vbLf, "") = aktiv_konf Then
+                    Replace(line_parts(0), vbLf, "")
                     ' The text left after "SIZE:" is converted implicitly to Integer.
-                    file_size = Replace(txt_size(1), "SIZE:", "")
+                    file_size = Replace(line_parts(1), "SIZE:", "")
                     found_ck = True
                 End If
             Next
